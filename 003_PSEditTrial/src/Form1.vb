@@ -43,7 +43,10 @@ Public Class Form1
 
         ' Initialize printer type
         cmbPrinters.Items.Add("2 Printers")
-        ' Only the two-printer item is added here. Selecting it raises SelectedIndexChanged.
+        cmbPrinters.Items.Add("3 Printers")
+        cmbPrinters.Items.Add("4 Printers")
+        cmbPrinters.Items.Add("5 Printers")
+        ' Two printers is the default mode. Selecting it raises SelectedIndexChanged.
         cmbPrinters.SelectedItem = "2 Printers"
 
     End Sub

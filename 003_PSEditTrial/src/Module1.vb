@@ -35,7 +35,7 @@ Module Module1
             strKeyFile = GetFolderPath(System.Environment.SpecialFolder.ApplicationData).ToString
             strKeyFile += "\PrinterSwitcher"
 
-            strRegDaysLeft = GetKey("GUIDrandomizer")
+            strRegDaysLeft = GetKey("GUIDRandomizer")
             If strRegDaysLeft = Nothing And Not (File.Exists(strKeyFile & "\PS.dat")) Then
                 strRegDaysLeft = Encrypt("HamburgerHill" & Now.ToShortDateString & "Platoon")
                 SetKey("GUIDRandomizer", strRegDaysLeft)
