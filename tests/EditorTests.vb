@@ -5,10 +5,6 @@ Public Class EditorTests
     Private ReadOnly folder As String = NewFolder()
     Private ReadOnly editor As PSEditTrial.Form1 = ShowEditor()
 
-    Private Shared Function NameFields(editor As PSEditTrial.Form1) As String()
-        Return {editor.PrinterName1.Text, editor.PrinterName2.Text, editor.PrinterName3.Text, editor.PrinterName4.Text, editor.PrinterName5.Text}
-    End Function
-
     Private Function SaveAs() As Dialogs
         editor.SaveFileDialog1.InitialDirectory = folder
         Return Dialogs.Run(AddressOf editor.mnuSaveAs.PerformClick, AddressOf Dialogs.Accept)
@@ -24,11 +20,7 @@ Public Class EditorTests
 
     <Fact>
     Public Sub SaveAsWritesAFileThatOpenReadsBackIntoEveryField()
-        editor.cmbPrinters.SelectedItem = "4 Printers"
-        editor.PrinterName1.Text = "Office"
-        editor.PrinterName2.Text = "Labels"
-        editor.PrinterName3.Text = "Invoices"
-        editor.PrinterName4.Text = "Photos"
+        EnterRoles(editor, "Office", "Labels", "Invoices", "Photos")
         editor.rdbNederlands.Checked = True
         editor.Audience.Text = "Acme"
         Assert.Empty(SaveAs().Messages)
@@ -40,7 +32,7 @@ Public Class EditorTests
 
         Assert.Equal(editor.GUID.Text, reopened.GUID.Text)
         Assert.Equal("4 Printers", reopened.cmbPrinters.SelectedItem)
-        Assert.Equal({"Office", "Labels", "Invoices", "Photos", ""}, NameFields(reopened))
+        Assert.Equal({"Office", "Labels", "Invoices", "Photos", ""}, NameFields(reopened).Select(Function(field) field.Text))
         Assert.True(reopened.rdbNederlands.Checked)
         Assert.True(reopened.PrinterName4.Enabled)
     End Sub
@@ -73,12 +65,10 @@ Public Class EditorTests
 
     <Fact>
     Public Sub NewClearsTheFields()
-        editor.cmbPrinters.SelectedItem = "5 Printers"
-        editor.PrinterName1.Text = "Office"
-        editor.PrinterName5.Text = "Photos"
+        EnterRoles(editor, "Office", "", "", "", "Photos")
         editor.rdbNederlands.Checked = True
         editor.mnuNew.PerformClick()
-        Assert.Equal({"", "", "", "", ""}, NameFields(editor))
+        Assert.Equal({"", "", "", "", ""}, NameFields(editor).Select(Function(field) field.Text))
         Assert.Equal("2 Printers", editor.cmbPrinters.SelectedItem)
         Assert.True(editor.rdbEnglish.Checked)
         Assert.False(editor.PrinterName5.Enabled)
@@ -93,15 +83,13 @@ Public Class EditorTests
             {"2 Printers", {True, True, False, False, False}}}
         For Each mode In expected
             editor.cmbPrinters.SelectedItem = mode.Key
-            Assert.Equal(mode.Value, {editor.PrinterName1.Enabled, editor.PrinterName2.Enabled, editor.PrinterName3.Enabled, editor.PrinterName4.Enabled, editor.PrinterName5.Enabled})
+            Assert.Equal(mode.Value, NameFields(editor).Select(Function(field) field.Enabled))
         Next
     End Sub
 
     <Fact>
     Public Sub PreviewShowsTheRolesAndTheirRows()
-        editor.cmbPrinters.SelectedItem = "3 Printers"
-        editor.PrinterName1.Text = "Office"
-        editor.PrinterName3.Text = "Invoices"
+        EnterRoles(editor, "Office", "", "Invoices")
         Dim preview = PSEditTrial.Module1.Preview
         Dim labels As String() = Nothing
         Dim rows As Boolean() = Nothing

@@ -23,7 +23,7 @@ Public Class PSConfigTests
         SaveSetting("PrinterSwitcher", id, "Printer3", "Printer_Since_Removed")
         Dim listed As List(Of Object) = Nothing
         Dim rows As Boolean() = Nothing
-        Dim label1, preselected, cleared As String
+        Dim label1 As String = Nothing, preselected As String = Nothing, cleared As String = Nothing
         Try
             StartPSConfig(Sub(config)
                               listed = config.cmbPrinter1.Items.Cast(Of Object)().ToList()

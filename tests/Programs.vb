@@ -38,13 +38,21 @@ Friend Module Programs
     ' its unique identifier.
     Function WriteConfig(folder As String, ParamArray roles As String()) As String
         Dim editor = ShowEditor()
-        Dim names = {editor.PrinterName1, editor.PrinterName2, editor.PrinterName3, editor.PrinterName4, editor.PrinterName5}
-        editor.cmbPrinters.SelectedItem = roles.Length & " Printers"
-        For i = 0 To roles.Length - 1
-            names(i).Text = roles(i)
-        Next
+        EnterRoles(editor, roles)
         editor.WriteConfigFile(IO.Path.Combine(folder, "PSConfig.cfg"))
         editor.Hide()
         Return editor.GUID.Text
     End Function
+
+    Function NameFields(editor As PSEditTrial.Form1) As TextBox()
+        Return {editor.PrinterName1, editor.PrinterName2, editor.PrinterName3, editor.PrinterName4, editor.PrinterName5}
+    End Function
+
+    ' Chooses the Editor's mode for as many roles as there are names, and types the names.
+    Sub EnterRoles(editor As PSEditTrial.Form1, ParamArray roles As String())
+        editor.cmbPrinters.SelectedItem = roles.Length & " Printers"
+        For i = 0 To roles.Length - 1
+            NameFields(editor)(i).Text = roles(i)
+        Next
+    End Sub
 End Module
