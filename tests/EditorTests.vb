@@ -26,6 +26,7 @@ Public Class EditorTests
         Assert.Empty(SaveAs().Messages)
 
         Dim reopened = ShowEditor()
+        EnterRoles(reopened, "Old", "Old", "Old", "Old", "Old")
         reopened.OpenFileDialog1.InitialDirectory = folder
         reopened.OpenFileDialog1.FileName = "PSConfig.cfg"
         Dialogs.Run(AddressOf reopened.mnuOpen.PerformClick, AddressOf Dialogs.Accept)

@@ -152,9 +152,8 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Reads a file written by WriteConfigFile. Entries with an empty value (for example a bare
-    ''' "Printer3=") are shorter than ten characters and are skipped, so the matching field keeps
-    ''' whatever it held before the open.
+    ''' Reads a file written by WriteConfigFile. An entry with an empty value (for example a bare
+    ''' "Printer3=") clears its field, so no name from before the open is kept.
     ''' </summary>
     Public Sub ReadConfigFile(ByVal strFile As String)
 
@@ -179,7 +178,7 @@ Public Class Form1
                 ' by exactly one LF.
                 intCounter = intCounter + 2
                 intBegin = intCounter
-                If strResult.Length > 9 Then
+                If strResult.Length >= 9 Then
                     Select Case strResult.Substring(0, 9)
                         Case "Printers="
                             ' Only the first character of the value is used, so "Printers=4"
@@ -311,9 +310,8 @@ Public Class Form1
         ' Takes the leading digit of the combo text, for example "5 Printers" gives 5.
         sngPrinters = Convert.ToSingle(cmbPrinters.Text.Substring(0, 1))
         strAudience = Audience.Text
-        ' This overwrites strLanguage with the language chosen for the file, and later message
-        ' texts read it. The form captions are not retranslated here.
-        If rdbEnglish.Checked Then strLanguage = "English" Else strLanguage = "Nederlands"
+        ' The preview shows the language chosen for the file; strLanguage stays the interface language.
+        If rdbEnglish.Checked Then strAppLanguage = "English" Else strAppLanguage = "Nederlands"
 
         ' Start form
         Preview.ShowDialog()

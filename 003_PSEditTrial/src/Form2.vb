@@ -14,7 +14,7 @@ Partial Public Class Form2
         Dim strSelectAny As String
         Dim strNoPrinter As String
 
-        If strLanguage = "English" Then
+        If strAppLanguage = "English" Then
             PrinterFont = strAppTitle & " - Configuration"
             strSelectAny = "Please select your "
             strNoPrinter = "No printer selected"
