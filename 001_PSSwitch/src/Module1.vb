@@ -62,10 +62,12 @@ Module Module1
             End Select
 
         Catch ex As Exception
-            ' Only error 5 gets a message; other exceptions end without one.
+            ' Error 5 gets its own message; any other failure is told with the exception's text.
             If Err.Number = 5 Then
                 ErrorMessage("Your current .NET Framework security settings prohibit running this program with the required permissions from its current location.")
                 End
+            Else
+                ErrorMessage(ex.Message)
             End If
         End Try
 
@@ -140,59 +142,62 @@ Module Module1
         Dim strBuffer As String
 
         FileOpen(1, strFile, OpenMode.Input)
+        Try
 
-        While Not EOF(1)
-            strTokens &= LineInput(1)
-        End While
+            While Not EOF(1)
+                strTokens &= LineInput(1)
+            End While
 
-        strTokens = Decrypt(strTokens)
-        ' LineInput strips line ends, so the decrypted text carries its own CRLFs; the appended
-        ' CRLF makes the last entry get parsed too.
-        strTokens &= vbCrLf
+            strTokens = Decrypt(strTokens)
+            ' LineInput strips line ends, so the decrypted text carries its own CRLFs; the appended
+            ' CRLF makes the last entry get parsed too.
+            strTokens &= vbCrLf
 
-        Do Until intPointer = strTokens.Length
-            If Not strTokens.Substring(intPointer, 1) = vbCr Then
-                intPointer += 1
-            Else
-                strBuffer = strTokens.Substring(intStart, intPointer - intStart)
-                ' Skips both CR and LF; entries are assumed to be separated by CRLF pairs.
-                intPointer += 2
-                intStart = intPointer
+            Do Until intPointer = strTokens.Length
+                If Not strTokens.Substring(intPointer, 1) = vbCr Then
+                    intPointer += 1
+                Else
+                    strBuffer = strTokens.Substring(intStart, intPointer - intStart)
+                    ' Skips both CR and LF; entries are assumed to be separated by CRLF pairs.
+                    intPointer += 2
+                    intStart = intPointer
 
-                ' Longer than nine so a key with an empty value is ignored and Substring(0, 9)
-                ' cannot fail.
-                If strBuffer.Length > 9 Then
-                    Select Case strBuffer.Substring(0, 9)
-                        Case "Printers="
-                            ' Only a single digit is read after "Printers=".
-                            intPrinters = Convert.ToInt16(strBuffer.Substring(9, 1))
+                    ' Longer than nine so a key with an empty value is ignored and Substring(0, 9)
+                    ' cannot fail.
+                    If strBuffer.Length > 9 Then
+                        Select Case strBuffer.Substring(0, 9)
+                            Case "Printers="
+                                ' Only a single digit is read after "Printers=".
+                                intPrinters = Convert.ToInt16(strBuffer.Substring(9, 1))
 
-                        Case "Printer1="
-                            strPrinter(1) = strBuffer.Substring(9, strBuffer.Length - 9)
+                            Case "Printer1="
+                                strPrinter(1) = strBuffer.Substring(9, strBuffer.Length - 9)
 
-                        Case "Printer2="
-                            strPrinter(2) = strBuffer.Substring(9, strBuffer.Length - 9)
+                            Case "Printer2="
+                                strPrinter(2) = strBuffer.Substring(9, strBuffer.Length - 9)
 
-                        Case "Printer3="
-                            strPrinter(3) = strBuffer.Substring(9, strBuffer.Length - 9)
+                            Case "Printer3="
+                                strPrinter(3) = strBuffer.Substring(9, strBuffer.Length - 9)
 
-                        Case "Printer4="
-                            strPrinter(4) = strBuffer.Substring(9, strBuffer.Length - 9)
+                            Case "Printer4="
+                                strPrinter(4) = strBuffer.Substring(9, strBuffer.Length - 9)
 
-                        Case "Printer5="
-                            strPrinter(5) = strBuffer.Substring(9, strBuffer.Length - 9)
+                            Case "Printer5="
+                                strPrinter(5) = strBuffer.Substring(9, strBuffer.Length - 9)
 
-                        Case "Language="
-                            strLanguage = strBuffer.Substring(9, strBuffer.Length - 9)
+                            Case "Language="
+                                strLanguage = strBuffer.Substring(9, strBuffer.Length - 9)
 
-                        Case "UniqueID="
-                            strGlobalID = strBuffer.Substring(9, strBuffer.Length - 9)
-                    End Select
+                            Case "UniqueID="
+                                strGlobalID = strBuffer.Substring(9, strBuffer.Length - 9)
+                        End Select
+                    End If
                 End If
-            End If
-        Loop
+            Loop
 
-        FileClose(1)
+        Finally
+            FileClose(1)
+        End Try
     End Sub
 
     Sub ErrorMessage(ByVal strMessage As String)
