@@ -40,6 +40,9 @@ Module Module1
             If Err.Number = 5 Then
                 ErrorMessage("Your current .NET Framework security settings prohibit running this program with the required permissions from its current location.")
                 End
+            Else
+                ErrorMessage(ex.Message)
+                End
             End If
         End Try
 
@@ -60,50 +63,53 @@ Module Module1
 
 
         FileOpen(1, strFile, OpenMode.Input)
+        Try
 
-        Do While EOF(1) = False
-            strFileContent = strFileContent & LineInput(1)
-        Loop
+            Do While EOF(1) = False
+                strFileContent = strFileContent & LineInput(1)
+            Loop
 
-        strFileContent = Decrypt(strFileContent)
+            strFileContent = Decrypt(strFileContent)
 
-        strFileContent = strFileContent & vbCrLf
-        Do While intStart <> strFileContent.Length
-            If strFileContent.Substring(intStart, 1) = vbCr Then
-                strLine = strFileContent.Substring(intLength, intStart - intLength)
-                intStart = intStart + 2
-                intLength = intStart
-                If strLine.Length > 9 Then
-                    strPrinterIndex = strLine.Substring(0, 9)
-                    Select Case strPrinterIndex
-                        Case "Printers="
-                            intPrinters = Convert.ToInt16(strLine.Substring(9, 1))
-                        Case "Printer1="
-                            strPrinter(1) = strLine.Substring(9, strLine.Length - 9)
-                        Case "Printer2="
-                            strPrinter(2) = strLine.Substring(9, strLine.Length - 9)
-                        Case "Printer3="
-                            strPrinter(3) = strLine.Substring(9, strLine.Length - 9)
-                        Case "Printer4="
-                            strPrinter(4) = strLine.Substring(9, strLine.Length - 9)
-                        Case "Printer5="
-                            strPrinter(5) = strLine.Substring(9, strLine.Length - 9)
-                        Case "Language="
-                            strLanguage = strLine.Substring(9, strLine.Length - 9)
-                        Case "UniqueID="
-                            strGlobalID = strLine.Substring(9, strLine.Length - 9)
-                        Case "DVeloper="
-                            strRegName = strLine.Substring(9, strLine.Length - 9)
-                        Case "Audience="
-                            strAudience = strLine.Substring(9, strLine.Length - 9)
-                    End Select
+            strFileContent = strFileContent & vbCrLf
+            Do While intStart <> strFileContent.Length
+                If strFileContent.Substring(intStart, 1) = vbCr Then
+                    strLine = strFileContent.Substring(intLength, intStart - intLength)
+                    intStart = intStart + 2
+                    intLength = intStart
+                    If strLine.Length > 9 Then
+                        strPrinterIndex = strLine.Substring(0, 9)
+                        Select Case strPrinterIndex
+                            Case "Printers="
+                                intPrinters = Convert.ToInt16(strLine.Substring(9, 1))
+                            Case "Printer1="
+                                strPrinter(1) = strLine.Substring(9, strLine.Length - 9)
+                            Case "Printer2="
+                                strPrinter(2) = strLine.Substring(9, strLine.Length - 9)
+                            Case "Printer3="
+                                strPrinter(3) = strLine.Substring(9, strLine.Length - 9)
+                            Case "Printer4="
+                                strPrinter(4) = strLine.Substring(9, strLine.Length - 9)
+                            Case "Printer5="
+                                strPrinter(5) = strLine.Substring(9, strLine.Length - 9)
+                            Case "Language="
+                                strLanguage = strLine.Substring(9, strLine.Length - 9)
+                            Case "UniqueID="
+                                strGlobalID = strLine.Substring(9, strLine.Length - 9)
+                            Case "DVeloper="
+                                strRegName = strLine.Substring(9, strLine.Length - 9)
+                            Case "Audience="
+                                strAudience = strLine.Substring(9, strLine.Length - 9)
+                        End Select
+                    End If
+                Else
+                    intStart = intStart + 1
                 End If
-            Else
-                intStart = intStart + 1
-            End If
-        Loop
+            Loop
 
-        FileClose(1)
+        Finally
+            FileClose(1)
+        End Try
     End Sub
 
     Public Sub ErrorMessage(ByVal strMessage As String)
