@@ -3,7 +3,7 @@ Imports System.IO
 Module Module1
     Public strAppTitle As String = "PrintSwitcher 1.0"
     Public strPrinter(5), strSelectedPrinter(5), strLanguage, strGlobalID, strMode As String
-    Public intKey As String = "17345092769870923459723452345289752980734509829525"
+    Public strEncryptionKey As String = "17345092769870923459723452345289752980734509829525"
     Public intPrinters, intKeyIndex As Integer
 
     Sub Main()
@@ -324,14 +324,14 @@ Module Module1
     End Function
 
     Function GetKey() As Integer
-        If intKeyIndex + 2 > intKey.Length Then
+        If intKeyIndex + 2 > strEncryptionKey.Length Then
             intKeyIndex = 0
         End If
 
         ' The key string is read as two-digit pairs, so each shift is 0 to 99; the index wraps to
         ' the start when fewer than two digits remain.
-        Dim strBuffer As Integer = Convert.ToInt16(intKey.Substring(intKeyIndex, 2))
+        Dim intShift As Integer = Convert.ToInt16(strEncryptionKey.Substring(intKeyIndex, 2))
         intKeyIndex += 2
-        Return strBuffer
+        Return intShift
     End Function
 End Module

@@ -14,7 +14,7 @@ Module Module1
     Public Config As New Form2
     Public Eval As New frmEval
 
-    Public intKey As String = "17345092769870923459723452345289752980734509829525"
+    Public strEncryptionKey As String = "17345092769870923459723452345289752980734509829525"
     Public intKeyIndex As Integer
 
     Sub Main()
@@ -217,10 +217,10 @@ Module Module1
     End Function
 
     Function GetKey() As Integer
-        If intKeyIndex + 2 > intKey.Length Then
+        If intKeyIndex + 2 > strEncryptionKey.Length Then
             intKeyIndex = 0
         End If
-        GetKey = Convert.ToInt16(intKey.Substring(intKeyIndex, 2))
+        GetKey = Convert.ToInt16(strEncryptionKey.Substring(intKeyIndex, 2))
         intKeyIndex = intKeyIndex + 2
     End Function
 

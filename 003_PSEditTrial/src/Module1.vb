@@ -19,7 +19,7 @@ Module Module1
     Public sngPrinters As Single ' Number of printers
     Public strAppLanguage As String 'App Language
 
-    Public intKey As String = "17345092769870923459723452345289752980734509829525"
+    Public strEncryptionKey As String = "17345092769870923459723452345289752980734509829525"
     Public intKeyIndex As Integer
     Public intDaysLeft As Integer
 
@@ -172,8 +172,8 @@ Module Module1
     End Function
 
     Public Function GetKey() As Integer
-        If intKeyIndex + 2 > intKey.Length Then intKeyIndex = 0
-        GetKey = Convert.ToInt16(intKey.Substring(intKeyIndex, 2))
+        If intKeyIndex + 2 > strEncryptionKey.Length Then intKeyIndex = 0
+        GetKey = Convert.ToInt16(strEncryptionKey.Substring(intKeyIndex, 2))
         intKeyIndex = intKeyIndex + 2
     End Function
 
