@@ -55,10 +55,9 @@ Module Module1
     End Sub
 
     Public Sub ReadConfigFile(ByVal strFile As String)
+        Dim intPointer As Integer
         Dim intStart As Integer
-        Dim intLength As Integer
         Dim strLine As String
-        Dim strPrinterIndex As String
         Dim strFileContent As String
 
 
@@ -72,14 +71,13 @@ Module Module1
             strFileContent = Decrypt(strFileContent)
 
             strFileContent = strFileContent & vbCrLf
-            Do While intStart <> strFileContent.Length
-                If strFileContent.Substring(intStart, 1) = vbCr Then
-                    strLine = strFileContent.Substring(intLength, intStart - intLength)
-                    intStart = intStart + 2
-                    intLength = intStart
+            Do While intPointer <> strFileContent.Length
+                If strFileContent.Substring(intPointer, 1) = vbCr Then
+                    strLine = strFileContent.Substring(intStart, intPointer - intStart)
+                    intPointer = intPointer + 2
+                    intStart = intPointer
                     If strLine.Length > 9 Then
-                        strPrinterIndex = strLine.Substring(0, 9)
-                        Select Case strPrinterIndex
+                        Select Case strLine.Substring(0, 9)
                             Case "Printers="
                                 intPrinters = Convert.ToInt16(strLine.Substring(9, 1))
                             Case "Printer1="
@@ -103,7 +101,7 @@ Module Module1
                         End Select
                     End If
                 Else
-                    intStart = intStart + 1
+                    intPointer = intPointer + 1
                 End If
             Loop
 
