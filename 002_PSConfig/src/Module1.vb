@@ -28,7 +28,7 @@ Module Module1
                 End
             End If
 
-            If ValidGUID(strGlobalId) = False Then
+            If ValidGUID(strGlobalID) = False Then
                 If strLanguage = "Nederlands" Then
                     ErrorMessage("Het configuratiebestand bevat geen geldige unieke identificatiecode.")
                 Else
@@ -163,7 +163,7 @@ Module Module1
     End Function
 
     Public Function GetKey(ByVal strKey As String) As String
-        GetKey = GetSetting("PrinterSwitcher", strGlobalId, strKey)
+        GetKey = GetSetting("PrinterSwitcher", strGlobalID, strKey)
     End Function
 
     Public Function SetKey(ByVal strKey As String, ByVal strValue As String) As String
