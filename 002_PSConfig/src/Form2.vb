@@ -8,14 +8,13 @@ Public Class Form2
 	End Sub
 
     Private Sub Form2_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim strTitle, strPrompt, strNoPrinter As String
+        Dim strTitle, strPrompt As String
         Dim intTop, intHeight As Integer
 
         ' Only "English" selects English here; any other value gets the Dutch texts.
         If strLanguage = "English" Then
             strTitle = strAppTitle & " - Configuration"
             strPrompt = "Please select your "
-            strNoPrinter = "No printer selected"
 
             ' If both audience and name begin with "Evaluati", the name shows alone; otherwise the
             ' full registration line is built.
@@ -32,7 +31,6 @@ Public Class Form2
         Else
             strTitle = strAppTitle & " - Configuratie"
             strPrompt = "Selecteer uw "
-            strNoPrinter = "Geen printer geselecteerd"
 
             If strAudience.Substring(0, 8) = "Evaluati" Then
                 If strRegName.Substring(0, 8) = "Evaluati" Then
@@ -98,11 +96,10 @@ Public Class Form2
 
         ' Each row is 48 pixels tall starting at 16; with three printers the button sits at 160
         ' and the window is 216 high.
-        intTop = CInt(intPrinters * 48 + 16)
+        intTop = intPrinters * 48 + 16
         btnOK.Location = New Point(216, intTop)
-        intTop = CInt(intPrinters * 48 + 16)
         Registration.Location = New Point(8, intTop)
-        intHeight = CInt(intPrinters * 48 + 72)
+        intHeight = intPrinters * 48 + 72
         Config.Size = New System.Drawing.Size(302, intHeight)
 
         Config.CenterToScreen()
