@@ -9,29 +9,29 @@ Partial Public Class Form2
     End Sub
 
     Private Sub Form2_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim value, count, height As Integer
-        Dim PrinterFont As String
-        Dim strSelectAny As String
+        Dim intTop, count, intHeight As Integer
+        Dim strTitle As String
+        Dim strPrompt As String
         Dim strNoPrinter As String
 
         If strAppLanguage = "English" Then
-            PrinterFont = strAppTitle & " - Configuration"
-            strSelectAny = "Please select your "
+            strTitle = strAppTitle & " - Configuration"
+            strPrompt = "Please select your "
             strNoPrinter = "No printer selected"
             Registration.Text = "Evaluation version"
         Else
-            PrinterFont = strAppTitle & " - Configuratie"
-            strSelectAny = "Selecteer uw "
+            strTitle = strAppTitle & " - Configuratie"
+            strPrompt = "Selecteer uw "
             strNoPrinter = "Geen printer geselecteerd"
             Registration.Text = "Evaluatieversie"
         End If
 
-        Preview.Text = PrinterFont
-        Label1.Text = strSelectAny & strPrinter1 & ":"
-        Label2.Text = strSelectAny & strPrinter2 & ":"
-        Label3.Text = strSelectAny & strPrinter3 & ":"
-        Label4.Text = strSelectAny & strPrinter4 & ":"
-        Label5.Text = strSelectAny & strPrinter5 & ":"
+        Preview.Text = strTitle
+        Label1.Text = strPrompt & strPrinter1 & ":"
+        Label2.Text = strPrompt & strPrinter2 & ":"
+        Label3.Text = strPrompt & strPrinter3 & ":"
+        Label4.Text = strPrompt & strPrinter4 & ":"
+        Label5.Text = strPrompt & strPrinter5 & ":"
 
         'Clear the combo boxes because the printers are possibly already in.
         cmbPrinter1.Items.Clear()
@@ -92,16 +92,14 @@ Partial Public Class Form2
         ' Each role takes a 48-pixel row (label, then combo box), so the button and the
         ' registration text start at roles * 48 + 16. With 3 roles that is 160, and with 5 it is
         ' 256, the designer position.
-        value = CInt((sngPrinters * 48) + 16)
-        btnOK.Location = New System.Drawing.Point(216, value)
-
-        value = CInt((sngPrinters * 48) + 16)
-        Registration.Location = New System.Drawing.Point(8, value)
+        intTop = CInt((sngPrinters * 48) + 16)
+        btnOK.Location = New System.Drawing.Point(216, intTop)
+        Registration.Location = New System.Drawing.Point(8, intTop)
 
         ' The window height leaves 56 pixels below that row. For example, 3 roles give a height of
         ' 216.
-        height = CInt((sngPrinters * 48) + 72)
-        Preview.Size = New System.Drawing.Size(302, height)
+        intHeight = CInt((sngPrinters * 48) + 72)
+        Preview.Size = New System.Drawing.Size(302, intHeight)
 
         Preview.CenterToScreen()
 
