@@ -79,12 +79,12 @@ Module Module1
     End Sub
 
     Public Function GetExecFolder() As String
-        Dim tmpString As String
-        tmpString = System.Reflection.Assembly.GetExecutingAssembly.Location
-        Do While tmpString.Substring(tmpString.Length - 1, 1) <> System.IO.Path.DirectorySeparatorChar
-            tmpString = tmpString.Substring(0, tmpString.Length - 1)
+        Dim strFolder As String
+        strFolder = System.Reflection.Assembly.GetExecutingAssembly.Location
+        Do While strFolder.Substring(strFolder.Length - 1, 1) <> System.IO.Path.DirectorySeparatorChar
+            strFolder = strFolder.Substring(0, strFolder.Length - 1)
         Loop
-        GetExecFolder = tmpString
+        GetExecFolder = strFolder
     End Function
 
     Public Function GetKey(ByVal strKey As String) As String
@@ -98,38 +98,38 @@ Module Module1
     Public Function GenerateGUID() As String
         Dim strGUID As String
         Dim intNumber As Integer
-        Dim intThree As Integer
-        Dim intTwo As Integer
+        Dim intGroup As Integer
+        Dim intDigit As Integer
 
         strGUID = "{"
         Randomize()
-        For intThree = 1 To 5
-            For intTwo = 1 To 5
+        For intGroup = 1 To 5
+            For intDigit = 1 To 5
                 intNumber = Convert.ToInt16(Int(10 * Rnd()))
                 strGUID += Chr(intNumber + 48)
             Next
-            If intThree < 5 Then strGUID += "-"
+            If intGroup < 5 Then strGUID += "-"
         Next
         strGUID += "}"
         GenerateGUID = strGUID
     End Function
     Public Function ValidGUID(ByVal strGUID As String) As Boolean
-        Dim intIndex As Integer
+        Dim intDigits As Integer
 
         If strGUID = "" Then Return False
         If strGUID.Length <> 31 Then Return False
         If strGUID.Substring(0, 1) <> "{" Then Return False
-        intIndex = intIndex + 1
+        intDigits = intDigits + 1
         If strGUID.Substring(30, 1) <> "}" Then Return False
-        intIndex = intIndex + 1
-        For intTwo As Integer = 1 To 29
-            If intTwo <> 6 And intTwo <> 12 And intTwo <> 18 And intTwo <> 24 Then
-                If Asc(strGUID.Substring(intTwo, 1)) >= 48 And Asc(strGUID.Substring(intTwo, 1)) <= 57 Then intIndex = intIndex + 1
+        intDigits = intDigits + 1
+        For i As Integer = 1 To 29
+            If i <> 6 And i <> 12 And i <> 18 And i <> 24 Then
+                If Asc(strGUID.Substring(i, 1)) >= 48 And Asc(strGUID.Substring(i, 1)) <= 57 Then intDigits = intDigits + 1
             Else
-                If strGUID.Substring(intTwo, 1) = "-" Then intIndex = intIndex + 1
+                If strGUID.Substring(i, 1) = "-" Then intDigits = intDigits + 1
             End If
         Next
-        If intIndex = 31 Then Return True
+        If intDigits = 31 Then Return True
         Return False
     End Function
 
