@@ -31,7 +31,7 @@ Public Class Form1
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        ' Tgis subroutine is executed as soon as the program is opened
+        ' This subroutine is executed as soon as the program is opened
         ' Set main form title
         Editor.Text = strAppTitle + " - Editor"
 
@@ -97,15 +97,15 @@ Public Class Form1
         If strLanguage = "Nederlands" Then
             strTitle = "Over PrinterSwitcher"
             strMessage = strAppTitle + " is ontwikkeld door Jan de Vries."
-            strMessage = strMessage + Chr(13) + Chr(10) + "Copyright ©2004 Jalneria IT."
-            strMessage = strMessage + Chr(13) + Chr(10) + Chr(13) + Chr(10) + "Dit programma vereist Microsoft .NET Framework v1.1 of hoger."
-            strMessage = strMessage + Chr(13) + Chr(10) + Chr(13) + Chr(10) + "Bezoek www.jalneria.example voor meer informatie."
+            strMessage = strMessage + vbCrLf + "Copyright ©2004 Jalneria IT."
+            strMessage = strMessage + vbCrLf + vbCrLf + "Dit programma vereist Microsoft .NET Framework v1.1 of hoger."
+            strMessage = strMessage + vbCrLf + vbCrLf + "Bezoek www.jalneria.example voor meer informatie."
         Else
             strTitle = "About PrinterSwitcher"
             strMessage = strAppTitle + " was created by Jan de Vries."
-            strMessage = strMessage + Chr(13) + Chr(10) + "Copyright ©2004 Jalneria IT."
-            strMessage = strMessage + Chr(13) + Chr(10) + Chr(13) + Chr(10) + "This program requires the Microsoft .NET Framework v1.1 or higher."
-            strMessage = strMessage + Chr(13) + Chr(10) + Chr(13) + Chr(10) + "For details, please visit www.jalneria.example."
+            strMessage = strMessage + vbCrLf + "Copyright ©2004 Jalneria IT."
+            strMessage = strMessage + vbCrLf + vbCrLf + "This program requires the Microsoft .NET Framework v1.1 or higher."
+            strMessage = strMessage + vbCrLf + vbCrLf + "For details, please visit www.jalneria.example."
         End If
         MsgBox(strMessage, , strTitle)
 
@@ -117,28 +117,28 @@ Public Class Form1
         Dim strData As String
 
         ' Generate content of file
-        strData = "UniqueID=" & GUID.Text & Chr(13) & Chr(10)
+        strData = "UniqueID=" & GUID.Text & vbCrLf
         ' Stores only the leading digit of the combo text, for example "3 Printers" becomes "3".
         ' ReadConfigFile turns it back into the item text.
-        strData = strData & "Printers=" & cmbPrinters.Text.Substring(0, 1) & Chr(13) & Chr(10)
-        strData = strData & "Printer1=" & PrinterName1.Text & Chr(13) & Chr(10)
-        strData = strData & "Printer2=" & PrinterName2.Text & Chr(13) & Chr(10)
-        strData = strData & "Printer3=" & PrinterName3.Text & Chr(13) & Chr(10)
-        strData = strData & "Printer4=" & PrinterName4.Text & Chr(13) & Chr(10)
-        strData = strData & "Printer5=" & PrinterName5.Text & Chr(13) & Chr(10)
+        strData = strData & "Printers=" & cmbPrinters.Text.Substring(0, 1) & vbCrLf
+        strData = strData & "Printer1=" & PrinterName1.Text & vbCrLf
+        strData = strData & "Printer2=" & PrinterName2.Text & vbCrLf
+        strData = strData & "Printer3=" & PrinterName3.Text & vbCrLf
+        strData = strData & "Printer4=" & PrinterName4.Text & vbCrLf
+        strData = strData & "Printer5=" & PrinterName5.Text & vbCrLf
         ' These lines follow the interface language in strLanguage and do not use the Audience
         ' box. The Language entry below follows the radio buttons instead.
         If strLanguage = "Nederlands" Then
-            strData = strData & "Audience=Evaluatieversie" & Chr(13) & Chr(10)
-            strData = strData & "DVeloper=Evaluatieversie" & Chr(13) & Chr(10)
+            strData = strData & "Audience=Evaluatieversie" & vbCrLf
+            strData = strData & "DVeloper=Evaluatieversie" & vbCrLf
         Else
-            strData = strData & "Audience=Evaluation version" & Chr(13) & Chr(10)
-            strData = strData & "DVeloper=Evaluation version" & Chr(13) & Chr(10)
+            strData = strData & "Audience=Evaluation version" & vbCrLf
+            strData = strData & "DVeloper=Evaluation version" & vbCrLf
         End If
         If rdbEnglish.Checked Then
-            strData = strData & "Language=English" & Chr(13) & Chr(10)
+            strData = strData & "Language=English" & vbCrLf
         Else
-            strData = strData & "Language=Nederlands" & Chr(13) & Chr(10)
+            strData = strData & "Language=Nederlands" & vbCrLf
         End If
         strData = Encrypt(strData)
 
@@ -169,10 +169,10 @@ Public Class Form1
         ' Every entry must end in CR LF for the scanner below to pick it up. Appending one more
         ' pair makes sure the last entry is read even if the decrypted text does not end with a
         ' line break.
-        strData = strData & Chr(13) & Chr(10)
+        strData = strData & vbCrLf
         ' Read values from file
         Do Until intCounter = strData.Length
-            If strData.Substring(intCounter, 1) = Chr(13) Then
+            If strData.Substring(intCounter, 1) = vbCr Then
                 strResult = strData.Substring(intBegin, intCounter - intBegin)
                 ' This skips the CR and the LF after it. The scanner assumes every CR is followed
                 ' by exactly one LF.
@@ -477,7 +477,7 @@ Public Class Form1
         End If
         If System.IO.File.Exists(strFileName) Then
             ' Quoting keeps a path with spaces as a single argument to WordPad.
-            strFileName = Chr(34) & strFileName & Chr(34)
+            strFileName = ControlChars.Quote & strFileName & ControlChars.Quote
             Diagnostics.Process.Start("WordPad", strFileName)
         Else
             If strLanguage = "Nederlands" Then
