@@ -221,7 +221,7 @@ Module Module1
     End Function
 
     Function ValidGUID(ByVal strGUID As String) As Boolean
-        Dim i, j As Integer
+        Dim i, intDigits As Integer
 
         If strGUID = "" Then
             Return False
@@ -236,31 +236,31 @@ Module Module1
         If strGUID.Substring(0, 1) <> "{" Then
             Return False
         Else
-            j += 1
+            intDigits += 1
         End If
 
         If strGUID.Substring(30, 1) <> "}" Then
             Return False
         Else
-            j += 1
+            intDigits += 1
         End If
 
         For i = 1 To 29
             Select Case i
                 Case 6, 12, 18, 24
                     If strGUID.Substring(i, 1) = "-" Then
-                        j += 1
+                        intDigits += 1
                     End If
                 Case Else
                     If Asc(strGUID.Substring(i, 1)) >= 48 And Asc(strGUID.Substring(i, 1)) <= 57 Then
-                        j += 1
+                        intDigits += 1
                     End If
             End Select
         Next i
 
         ' One count per position, 2 braces plus 29 inner characters, so 31 means every position
         ' matched.
-        If j = 31 Then
+        If intDigits = 31 Then
             Return True
         Else
             Return False
