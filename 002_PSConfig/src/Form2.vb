@@ -124,18 +124,18 @@ Public Class Form2
 
     Public Sub GetCurrentPrinters()
         Dim intPrinterLoop As Integer
-        Dim strPrinter As String
+        Dim strInstalledPrinter As String
 
         ' Every installed printer goes into all five lists, so the same printer may be picked for
         ' more than one slot.
         For intPrinterLoop = 0 To (System.Drawing.Printing.PrinterSettings.InstalledPrinters.Count - 1)
-            strPrinter = System.Drawing.Printing.PrinterSettings.InstalledPrinters.Item(intPrinterLoop)
+            strInstalledPrinter = System.Drawing.Printing.PrinterSettings.InstalledPrinters.Item(intPrinterLoop)
 
-            cmbPrinter1.Items.Add(strPrinter)
-            cmbPrinter2.Items.Add(strPrinter)
-            cmbPrinter3.Items.Add(strPrinter)
-            cmbPrinter4.Items.Add(strPrinter)
-            cmbPrinter5.Items.Add(strPrinter)
+            cmbPrinter1.Items.Add(strInstalledPrinter)
+            cmbPrinter2.Items.Add(strInstalledPrinter)
+            cmbPrinter3.Items.Add(strInstalledPrinter)
+            cmbPrinter4.Items.Add(strInstalledPrinter)
+            cmbPrinter5.Items.Add(strInstalledPrinter)
         Next
     End Sub
 
